@@ -243,9 +243,9 @@ Friend Class frmVBLame
                         Dim sopt As String() = Split(s(i), ":")
                         Dim BitRateValue As Integer = CInt(sopt(1))
                         Dim BitRates() As Integer = CType([Enum].GetValues(GetType(cLameEncoder.ELameBitRate)), Integer())
-                        ' A value is applied only if it is found after the first entry of the
-                        ' ELameBitRate values. Any other value leaves BitRate as it was.
-                        If Array.IndexOf(BitRates, BitRateValue) > 0 Then
+                        ' A value is applied only if it is one of the ELameBitRate values. Any
+                        ' other value leaves BitRate as it was.
+                        If Array.IndexOf(BitRates, BitRateValue) >= 0 Then
                             m_cEncoder.BitRate = CType(BitRateValue, cLameEncoder.ELameBitRate)
                         End If
                     End If
