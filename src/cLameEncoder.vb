@@ -104,7 +104,7 @@ Public Class cLameEncoder
 
     Private Shared Sub CheckResult(ByVal result As Integer)
         If result <> 0 Then
-            Throw New Exception("lame_enc.dll error " & result & ": " & m_sErrors(Math.Min(result, 5)))
+            Throw New Exception("lame_enc.dll error " & result & If(result > 0 AndAlso result < m_sErrors.Length, ": " & m_sErrors(result), ""))
         End If
     End Sub
 
