@@ -14,26 +14,31 @@ Public Class ProgramTests
         Assert.Equal(0, xdotool.ExitCode)
     End Sub
 
+    Private ReadOnly m_asTexts As New List(Of String)
+
+    ' Reads the main window's controls once, then closes every open window, message boxes included.
+    Private Sub ReadAndCloseForms(ByVal sender As Object, ByVal e As EventArgs)
+        For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If form.Name = "frmVBLame" AndAlso m_asTexts.Count = 0 Then
+                For Each name In {"txtDLLMajorVersion", "txtDLLMinorVersion", "txtMajorVersion", "txtMinorVersion", "txtReleaseDate", "txtHomePage", "cboOption"}
+                    m_asTexts.Add(form.Controls.Find(name, True)(0).Text)
+                Next
+                m_asTexts.Add(CStr(CType(form.Controls.Find("cboOption", True)(0), ComboBox).Items.Count))
+            End If
+            form.Close()
+        Next
+    End Sub
+
     <Fact> Public Sub MainOpensTheWindowWithItsControlsFilled()
-        Dim texts As New List(Of String), timer As New Timer With {.Interval = 300}
-        ' The test host's own arguments reach ScanCommandLine, whose message box is closed here too.
-        AddHandler timer.Tick, Sub()
-                                   For Each form As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If form.Name = "frmVBLame" AndAlso texts.Count = 0 Then
-                                           For Each name In {"txtDLLMajorVersion", "txtDLLMinorVersion", "txtMajorVersion", "txtMinorVersion", "txtReleaseDate", "txtHomePage", "cboOption"}
-                                               texts.Add(form.Controls.Find(name, True)(0).Text)
-                                           Next
-                                           texts.Add(CStr(CType(form.Controls.Find("cboOption", True)(0), ComboBox).Items.Count))
-                                       End If
-                                       form.Close()
-                                   Next
-                               End Sub
+        Dim timer As New Timer With {.Interval = 300}
+        ' The test host's own arguments reach ScanCommandLine, whose message box is closed too.
+        AddHandler timer.Tick, AddressOf ReadAndCloseForms
         timer.Start()
         GetType(cLameEncoder).Assembly.EntryPoint.Invoke(Nothing, Nothing)
         timer.Stop()
-        Assert.DoesNotContain("-", texts)
-        Assert.Equal("3", texts(2))
-        Assert.Equal({"(Defaults)", "16"}, texts.Skip(6))
+        Assert.DoesNotContain("-", m_asTexts)
+        Assert.Equal("3", m_asTexts(2))
+        Assert.Equal({"(Defaults)", "16"}, m_asTexts.Skip(6))
     End Sub
 
     <Fact> Public Sub WithoutLameEncDllTheProgramEndsAfterItsMessage()

@@ -11,11 +11,11 @@ void *LoadLibraryA(const char *name)
 {
     Dl_info self;
     char path[PATH_MAX];
+    const char *slash;
     void *handle = NULL;
 
-    if (strchr(name, '/') == NULL && dladdr((void *)LoadLibraryA, &self) && strrchr(self.dli_fname, '/')) {
-        snprintf(path, sizeof path, "%.*s/%s",
-                 (int)(strrchr(self.dli_fname, '/') - self.dli_fname), self.dli_fname, name);
+    if (strchr(name, '/') == NULL && dladdr((void *)LoadLibraryA, &self) && (slash = strrchr(self.dli_fname, '/'))) {
+        snprintf(path, sizeof path, "%.*s/%s", (int)(slash - self.dli_fname), self.dli_fname, name);
         handle = dlopen(path, RTLD_NOW);
     }
     return handle ? handle : dlopen(name, RTLD_NOW);
