@@ -100,8 +100,13 @@ Friend Class frmVBLame
         'Disable the controls
         picEncode.Enabled = False
 
-        'Start the encoding. This call blocks until finished.
-        m_cEncoder.Encode()
+        'Start the encoding. This call blocks until finished. A failure is shown, and the controls
+        'below come back as after any other run.
+        Try
+            m_cEncoder.Encode()
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
 
         'Re-enable controls
         picEncode.Enabled = True
