@@ -5,11 +5,9 @@ Module Main
 #Region " Member Field Declarations "
 #End Region
 #Region " Methods "
-    ' DOCUMENTED
     Private Declare Function LoadLibrary Lib "kernel32" Alias _
         "LoadLibraryA" (ByVal lpFileName As String) As IntPtr
 
-    ' DOCUMENTED
     ''' <summary>
     ''' Determines the application's main entry point
     ''' </summary>
@@ -33,6 +31,5 @@ Module Main
         End If
 
     End Sub
-    ' DOCUMENTED
 #End Region
 End Module
