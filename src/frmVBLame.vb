@@ -139,11 +139,8 @@ Friend Class frmVBLame
     End Sub
 
     Private Sub cmdPickSource_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdPickSource.Click
-        Dim sFile As String
-
         If OpenFileDialog1.ShowDialog(Me) = DialogResult.OK Then
-            sFile = OpenFileDialog1.FileName
-            txtSourceFile.Text = sFile
+            txtSourceFile.Text = OpenFileDialog1.FileName
         End If
     End Sub
 
@@ -210,7 +207,7 @@ Friend Class frmVBLame
         ' For example, 12345 of 1000000 gives 0.012, shown as "1.2%".
         Dim pct As Double = 0
         'work out the current percentage
-        pct = Math.Round(CDbl(samplesDone) / CDbl(totalSamples), 3)
+        pct = Math.Round(samplesDone / totalSamples, 3)
         'if it's not the last update
         If pct <> perc Then
             'let the other events for this control get processed
